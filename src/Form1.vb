@@ -28,13 +28,13 @@ Public Class Form1
             ' Drops the first three characters (drive root) and the last four (".rtf"), e.g.
             ' "c:\memo.rtf" (11 chars) gives Mid(s, 4, 4) = "memo".
             filename = Mid(s, 4, Len(s) - 7)
-            TabControl1.TabPages.Add(filename)                  '新しいタブの作成
             Dim rich As New RichTextBox         'テキストボックス
             With rich
                 .Location = New Point(10, 10)
                 .Size = New Size(350, 230)
             End With
             rich.LoadFile(s)                                    'ファイルからの読みだし
+            TabControl1.TabPages.Add(filename)                  '新しいタブの作成
             TabControl1.TabPages.Item(cnt).Controls.Add(rich)   'タブの中にテキストボックスを入れる
             cnt += 1                                            'タブの数を増加
         End If
@@ -43,6 +43,7 @@ Public Class Form1
 
     Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Dim fn As String = "" 'タブの名称からファイル名を作る
+        Dim names As New List(Of String)  '保存したファイル名
         Dim k As Integer = 0
         Dim m As Integer = TabControl1.TabPages.Count()
         If m <> 0 Then
@@ -52,7 +53,9 @@ Public Class Form1
                 fn = TabControl1.TabPages(k).Text
                 fn = Replace(fn, "/", "-")
                 fn = Replace(fn, ":", "-")        ':は使えないので-にする
-                ' Tabs with the same name map to one file, so the later tab overwrites it.
+                ' A tab whose name an earlier tab took gets its index added, so it keeps a file of its own.
+                If names.Contains(fn) Then fn = fn & "-" & k
+                names.Add(fn)
                 fn = "c:\" & fn & ".rtf"
                 rich.SaveFile(fn, RichTextBoxStreamType.RichText)
             Next

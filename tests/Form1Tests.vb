@@ -97,8 +97,13 @@ Public Class Form1Tests
                     form.Button1.PerformClick()
                     form.TabControl1.TabPages(form.TabControl1.TabPages.Count - 1).Controls(0).Text = "memo " & CStr(d)
                 Next
+                ' A second tab of the first date must not overwrite the first tab's file.
+                form.DateTimePicker1.Value = dates(0)
+                form.Button1.PerformClick()
+                form.TabControl1.TabPages(2).Controls(0).Text = "again"
                 form.Button3.PerformClick()
             End Using
+            Assert.Equal(3, Directory.GetFiles(folder).Length)
             For Each d In dates
                 Using rich As New RichTextBox
                     rich.LoadFile("c:\" & CStr(d).Replace("/", "-").Replace(":", "-") & ".rtf")
