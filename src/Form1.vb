@@ -1,5 +1,5 @@
 Public Class Form1
-    Private cnt As Integer = 0                      '使われていない休止タブのカウンター
+    Private cnt As Integer = 0                      'タブの数（次のタブの番号）
     '新規タブを作成
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
